@@ -195,7 +195,7 @@ Public Class Form1
     Private Sub RadioButton_Magazyn_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_Magazyn.CheckedChanged
         If _load Then Exit Sub
 
-        If RadioButton_NEW.Checked = True Then
+        If RadioButton_Magazyn.Checked = True Then
             ComboBox_Magazyny.Enabled = True
         End If
 
@@ -217,7 +217,7 @@ Public Class Form1
     Private Sub RadioButton_Magazyn_ALL_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_Magazyn_ALL.CheckedChanged
         If _load Then Exit Sub
 
-        If RadioButton_ALL.Checked = True Then
+        If RadioButton_Magazyn_ALL.Checked = True Then
             ComboBox_Magazyny.Enabled = False
         End If
 

@@ -1,0 +1,119 @@
+Imports System.Configuration
+Imports System.Reflection
+Imports Npgsql
+
+''' <summary>The stand-in database, the program's controls, and a user answering its windows.</summary>
+Friend Module Pomoc
+
+    ''' <summary>Runs parameterised SQL (@p0, @p1, ...) on the stand-in and returns the first value.</summary>
+    Function Sql(_Polecenie As String, ParamArray _Wartosci As Object()) As Object
+        Using _Polaczenie As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("KB").ConnectionString)
+            _Polaczenie.Open()
+            Using _Komenda As New NpgsqlCommand(_Polecenie, _Polaczenie)
+                For i = 0 To _Wartosci.Length - 1
+                    _Komenda.Parameters.AddWithValue("p" & i, _Wartosci(i))
+                Next
+                Return _Komenda.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    Function K(Of T)(_Forma As Form, _Nazwa As String) As T
+        Return CType(CObj(_Forma.Controls.Find(_Nazwa, True)(0)), T)
+    End Function
+
+    ''' <summary>Raises a protected event method (OnCellClick, OnMouseEnter, ...) as the mouse would.</summary>
+    Sub Mysz(_Kontrolka As Control, _Metoda As String, _Argumenty As EventArgs)
+        _Kontrolka.GetType.GetMethod(_Metoda, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {_Argumenty.GetType}, Nothing).Invoke(_Kontrolka, {_Argumenty})
+    End Sub
+
+    ''' <summary>The numbers of the listed documents (those of the rows that _Warunek takes), sorted: the query has no ORDER BY.</summary>
+    Function Numery(_Forma As Form, Optional _Warunek As Func(Of DataGridViewRow, Boolean) = Nothing) As String()
+        Return K(Of DataGridView)(_Forma, "DGV_Dok").Rows.Cast(Of DataGridViewRow).Where(If(_Warunek, Function(w) True)).
+            Select(Function(w) CStr(w.Cells("DGV_Dok_NumerPelny").Value)).OrderBy(Function(n) n, StringComparer.Ordinal).ToArray
+    End Function
+
+    ''' <summary>Clicks the tick cell of the document's row.</summary>
+    Sub Zaznacz(_Forma As Form, _Numer As String)
+        Dim _Dok = K(Of DataGridView)(_Forma, "DGV_Dok")
+        Mysz(_Dok, "OnCellClick", New DataGridViewCellEventArgs(0, _Dok.Rows.Cast(Of DataGridViewRow).First(Function(w) CStr(w.Cells("DGV_Dok_NumerPelny").Value) = _Numer).Index))
+    End Sub
+
+    Private ReadOnly _Odpowiedzi As New Queue(Of Action(Of Form))
+    Private _Ostatnie As Form
+    Private WithEvents _Zegar As New Timer With {.Interval = 100}
+
+    ''' <summary>Answers the next modal windows, one action a window, in order.</summary>
+    Sub Odpowiedz(ParamArray _Akcje As Action(Of Form)())
+        For Each _Akcja In _Akcje
+            _Odpowiedzi.Enqueue(_Akcja)
+        Next
+        _Zegar.Start()
+    End Sub
+
+    ''' <summary>Presses the button with that text; in the folder dialog it first picks the user's own folder.</summary>
+    Function Nacisnij(_Tekst As String) As Action(Of Form)
+        Return Sub(_Okno)
+                   For Each _Drzewo As TreeView In Wszystkie(_Okno).OfType(Of TreeView)
+                       _Drzewo.SelectedNode = _Drzewo.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Personal")
+                   Next
+                   Wszystkie(_Okno).OfType(Of Button).First(Function(b) b.Text = _Tekst).PerformClick()
+               End Sub
+    End Function
+
+    Private Function Wszystkie(_Kontrolka As Control) As IEnumerable(Of Control)
+        Return _Kontrolka.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Wszystkie(c)))
+    End Function
+
+    Private Sub _Zegar_Tick(sender As Object, e As EventArgs) Handles _Zegar.Tick
+        If _Odpowiedzi.Count = 0 Then
+            _Zegar.Stop()
+            Return
+        End If
+        Dim _Okno As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso f IsNot _Ostatnie)
+        If _Okno Is Nothing Then Return
+        _Ostatnie = _Okno
+        _Odpowiedzi.Dequeue()(_Okno)
+    End Sub
+
+    ''' <summary>A fresh stand-in: the program's table dropped, its stored parameters gone, the documents laid anew.</summary>
+    Sub Dane()
+        _Odpowiedzi.Clear()
+        Using _Rejestr = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\JK_Bibliotekax_4\JKOPT2AMAVAT")
+            For Each _Klucz In _Rejestr.GetValueNames
+                _Rejestr.DeleteValue(_Klucz)
+            Next
+        End Using
+        Sql("DROP TABLE IF EXISTS JK_OPT2AMAVAT")
+        Sql("TRUNCATE cdn.Magazyny, cdn.FormyPlatnosci, cdn.Kontrahenci, cdn.TraNag, cdn.TraElem, cdn.Towary, cdn.KodyCN, cdn.VatNag, cdn.Firma, cdn.IntrastatNag, cdn.IntrastatElem")
+        Sql("INSERT INTO cdn.Magazyny VALUES (1, 'MAG', 'Magazyn główny', 'R1', 0), (2, 'MAG2', 'Drugi', 'R2', 0), (3, 'STARY', 'Stary', 'R3', 1)")
+        Sql("INSERT INTO cdn.FormyPlatnosci VALUES (1, 'gotówka'); INSERT INTO cdn.Kontrahenci VALUES (1, 'KLIENT')")
+        Sql("INSERT INTO cdn.Firma VALUES (1153, @p0), (1101, 'Firma')", "5250000001")
+        Dim _Dzien As New Date(Today.Year, Today.Month, 3)
+        ' id, type, correction, corrected id, buffer, number, day, warehouse, in the VAT register
+        For Each d In {({10, 302, 0, DBNull.Value, 0, "FS/1/DE", 0, 1, True}), ({11, 302, 1, 10, 0, "FSK/1/DE", 1, 1, True}),
+                       ({12, 305, 0, DBNull.Value, 0, "PA/1/DE", 1, 2, True}), ({13, 305, 1, 12, 0, "PAK/1/DE", 2, 2, True}),
+                       ({14, 302, 0, DBNull.Value, 0, "FS/2/PL", 0, 1, True}), ({15, 302, 0, DBNull.Value, 0, "FS/3/DE", 0, 1, False}),
+                       ({16, 302, 0, DBNull.Value, 1, "FS/4/DE", 0, 1, True}), ({17, 302, 0, DBNull.Value, 0, "FS/5/DE", 17, 1, True})}
+            Sql("INSERT INTO cdn.TraNag (TrN_TrNID, TrN_TypDokumentu, TrN_Korekta, TrN_ZwrId, TrN_Bufor, TrN_NumerPelny, TrN_DataDok, TrN_MagZrdId, " &
+                "TrN_FPlId, TrN_PodID, TrN_PodNazwa1, TrN_PodKodPocztowy) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, 1, 1, 'Müller GmbH', '10115')",
+                d(0), d(1), d(2), d(3), d(4), d(5), _Dzien.AddDays(d(6)), d(7))
+            If d(8) Then Sql("INSERT INTO cdn.VatNag VALUES (@p0)", d(0))
+        Next
+        Sql("INSERT INTO cdn.KodyCN VALUES (1, '85171300'), (2, '99831300'); INSERT INTO cdn.Towary VALUES (1, 1, 1), (2, 4, 2)")
+        ' document, goods, gross, net
+        For Each e In {({10, 1, 123.45D, 100.37D}), ({10, 2, 50D, 40.65D}), ({11, 1, -23.45D, -19.07D}), ({12, 1, 10D, 8.13D})}
+            Sql("INSERT INTO cdn.TraElem VALUES (@p0, @p1, 'KOD' || @p1, 'Towar ' || @p1, 'szt', 1, 23, @p3, @p2)", e(0), e(1), e(2), e(3))
+        Next
+        Sql("INSERT INTO cdn.IntrastatNag VALUES (1, 1, 2020, 5, 1, 0), (2, 1, 2020, 6, 1, 0)")
+        Sql("INSERT INTO cdn.IntrastatElem VALUES (1, '85171300', 'DE', 1.5), (2, '85171300', 'DE', 2.25), (1, '99999999050', 'DE', 0.75)")
+    End Sub
+
+    ''' <summary>Starts the program's main form as the program does, answering the demo notice.</summary>
+    Function Uruchom() As Form1
+        Dim _Forma As New Form1
+        Odpowiedz(Nacisnij("OK"))
+        _Forma.Show()
+        Return _Forma
+    End Function
+End Module
