@@ -54,6 +54,7 @@ Partial Class Form_Pusta
         '_Form_Opcje
         '
         Me._Form_Opcje.AutoSize = True
+        Me._Form_Opcje.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me._Form_Opcje.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me._Form_Opcje.Controls.Add(Me.Button_Konfiguracja)
         Me._Form_Opcje.Location = New System.Drawing.Point(0, 24)

@@ -6,6 +6,7 @@ Imports Npgsql
 
 Public Module Module_JK_Tabele
 
+    ''' <summary>Set by the program; the stand-in has no ERP version of its own to check against.</summary>
     Public _Wspolpraca_Z_Optima As Boolean = False
     Public _Sprawdzac_Wersje As Boolean = False
 

@@ -20,7 +20,7 @@ Public Module Module_Komunikat
     ''' Shows _Tekst ("|" breaks the line) on the colour _Kolor with up to three buttons: a button with
     ''' no text and a Blank icon is left out. The buttons answer _Wynik1, Cancel and Ignore.
     ''' </summary>
-    ''' <param name="_Szerokosc">The window's width and height (-1: fitted to the text).</param>
+    ''' <param name="_Szerokosc">With _Wysokosc, the window's least size (-1: fitted to the text).</param>
     Public Function JK_Komunikat(_Kolor As _Tlo, _Obraz As _Ikona, _Tytul As String, _Tekst As String,
                                  _Przycisk1 As String, _Ikona1 As _Button_Ikona, _Przycisk2 As String, _Ikona2 As _Button_Ikona,
                                  _Modalny As Boolean, _Szerokosc As Integer, _Wynik1 As DialogResult, _Wysokosc As Integer,
