@@ -64,7 +64,7 @@ Public Class Form1Testy
     <Fact>
     Public Sub Tylko_nowe_pomija_wyeksportowane_a_wszystkie_je_oznaczaja()
         Dim f = Uruchom()
-        Sql("INSERT INTO JK_OPT2AMAVAT (JK_OPT2AMAVAT_TrNID, JK_OPT2AMAVAT_Eksport) VALUES (10, 1)")
+        Sql("INSERT INTO JK_OPT2AMAVAT (JK_OPT2AMAVAT_TrNID, JK_OPT2AMAVAT_Eksport) VALUES (@p0, @p1)", 10, 1)
         f.Button_Wczytaj.PerformClick()
         Assert.Equal({"FSK/1/DE", "PA/1/DE", "PAK/1/DE"}, Numery(f))
 

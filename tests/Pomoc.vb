@@ -86,9 +86,10 @@ Friend Module Pomoc
         End Using
         Sql("DROP TABLE IF EXISTS JK_OPT2AMAVAT")
         Sql("TRUNCATE cdn.Magazyny, cdn.FormyPlatnosci, cdn.Kontrahenci, cdn.TraNag, cdn.TraElem, cdn.Towary, cdn.KodyCN, cdn.VatNag, cdn.Firma, cdn.IntrastatNag, cdn.IntrastatElem")
-        Sql("INSERT INTO cdn.Magazyny VALUES (1, 'MAG', 'Magazyn główny', 'R1', 0), (2, 'MAG2', 'Drugi', 'R2', 0), (3, 'STARY', 'Stary', 'R3', 1)")
-        Sql("INSERT INTO cdn.FormyPlatnosci VALUES (1, 'gotówka'); INSERT INTO cdn.Kontrahenci VALUES (1, 'KLIENT')")
-        Sql("INSERT INTO cdn.Firma VALUES (1153, @p0), (1101, 'Firma')", "5250000001")
+        Wstaw("cdn.Magazyny", {1, "MAG", "Magazyn główny", "R1", 0}, {2, "MAG2", "Drugi", "R2", 0}, {3, "STARY", "Stary", "R3", 1})
+        Wstaw("cdn.FormyPlatnosci", {1, "gotówka"})
+        Wstaw("cdn.Kontrahenci", {1, "KLIENT"})
+        Wstaw("cdn.Firma", {1153, "5250000001"}, {1101, "Firma"})
         Dim _Dzien As New Date(Today.Year, Today.Month, 3)
         ' id, type, correction, corrected id, buffer, number, day, warehouse, in the VAT register
         For Each d In {({10, 302, 0, DBNull.Value, 0, "FS/1/DE", 0, 1, True}), ({11, 302, 1, 10, 0, "FSK/1/DE", 1, 1, True}),
@@ -96,17 +97,23 @@ Friend Module Pomoc
                        ({14, 302, 0, DBNull.Value, 0, "FS/2/PL", 0, 1, True}), ({15, 302, 0, DBNull.Value, 0, "FS/3/DE", 0, 1, False}),
                        ({16, 302, 0, DBNull.Value, 1, "FS/4/DE", 0, 1, True}), ({17, 302, 0, DBNull.Value, 0, "FS/5/DE", 17, 1, True})}
             Sql("INSERT INTO cdn.TraNag (TrN_TrNID, TrN_TypDokumentu, TrN_Korekta, TrN_ZwrId, TrN_Bufor, TrN_NumerPelny, TrN_DataDok, TrN_MagZrdId, " &
-                "TrN_FPlId, TrN_PodID, TrN_PodNazwa1, TrN_PodKodPocztowy) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, 1, 1, 'Müller GmbH', '10115')",
-                d(0), d(1), d(2), d(3), d(4), d(5), _Dzien.AddDays(d(6)), d(7))
-            If d(8) Then Sql("INSERT INTO cdn.VatNag VALUES (@p0)", d(0))
+                "TrN_FPlId, TrN_PodID, TrN_PodNazwa1, TrN_PodKodPocztowy) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p8, @p9, @p10)",
+                d(0), d(1), d(2), d(3), d(4), d(5), _Dzien.AddDays(d(6)), d(7), 1, "Müller GmbH", "10115")
+            If d(8) Then Wstaw("cdn.VatNag", {d(0)})
         Next
-        Sql("INSERT INTO cdn.KodyCN VALUES (1, '85171300'), (2, '99831300'); INSERT INTO cdn.Towary VALUES (1, 1, 1), (2, 4, 2)")
-        ' document, goods, gross, net
-        For Each e In {({10, 1, 123.45D, 100.37D}), ({10, 2, 50D, 40.65D}), ({11, 1, -23.45D, -19.07D}), ({12, 1, 10D, 8.13D})}
-            Sql("INSERT INTO cdn.TraElem VALUES (@p0, @p1, 'KOD' || @p1, 'Towar ' || @p1, 'szt', 1, 23, @p3, @p2)", e(0), e(1), e(2), e(3))
+        Wstaw("cdn.KodyCN", {1, "85171300"}, {2, "99831300"})
+        Wstaw("cdn.Towary", {1, 1, 1}, {2, 4, 2})
+        ' document, goods, code, name, unit, quantity, VAT rate, net, gross
+        Wstaw("cdn.TraElem", {10, 1, "KOD1", "Towar 1", "szt", 1, 23, 100.37D, 123.45D}, {10, 2, "KOD2", "Usługa 2", "szt", 1, 23, 40.65D, 50D},
+              {11, 1, "KOD1", "Towar 1", "szt", 1, 23, -19.07D, -23.45D}, {12, 1, "KOD1", "Towar 1", "szt", 1, 23, 8.13D, 10D})
+        Wstaw("cdn.IntrastatNag", {1, 1, 2020, 5, 1, 0}, {2, 1, 2020, 6, 1, 0})
+        Wstaw("cdn.IntrastatElem", {1, "85171300", "DE", 1.5D}, {2, "85171300", "DE", 2.25D}, {1, "99999999050", "DE", 0.75D})
+    End Sub
+
+    Sub Wstaw(_Tabela As String, ParamArray _Wiersze As Object()())
+        For Each _Wiersz In _Wiersze
+            Sql("INSERT INTO " & _Tabela & " VALUES (" & String.Join(", ", _Wiersz.Select(Function(w, i) "@p" & i)) & ")", _Wiersz)
         Next
-        Sql("INSERT INTO cdn.IntrastatNag VALUES (1, 1, 2020, 5, 1, 0), (2, 1, 2020, 6, 1, 0)")
-        Sql("INSERT INTO cdn.IntrastatElem VALUES (1, '85171300', 'DE', 1.5), (2, '85171300', 'DE', 2.25), (1, '99999999050', 'DE', 0.75)")
     End Sub
 
     ''' <summary>Starts the program's main form as the program does, answering the demo notice.</summary>
