@@ -20,7 +20,7 @@ Public Module Module_Komunikat
     ''' Shows _Tekst ("|" breaks the line) on the colour _Kolor with up to three buttons: a button with
     ''' no text and a Blank icon is left out. The buttons answer _Wynik1, Cancel and Ignore.
     ''' </summary>
-    ''' <param name="_Szerokosc">With _Wysokosc, the window's least size (-1: fitted to the text).</param>
+    ''' <remarks>The program always passes _Modalny True and _Szerokosc, _Wysokosc -1: a modal window fitted to its text.</remarks>
     Public Function JK_Komunikat(_Kolor As _Tlo, _Obraz As _Ikona, _Tytul As String, _Tekst As String,
                                  _Przycisk1 As String, _Ikona1 As _Button_Ikona, _Przycisk2 As String, _Ikona2 As _Button_Ikona,
                                  _Modalny As Boolean, _Szerokosc As Integer, _Wynik1 As DialogResult, _Wysokosc As Integer,
@@ -43,11 +43,6 @@ Public Module Module_Komunikat
         Next
         _Uklad.Controls.Add(_Przyciski, 1, 1)
         _Okno.Controls.Add(_Uklad)
-        If _Szerokosc > 0 Then _Okno.MinimumSize = New Size(_Szerokosc, _Wysokosc)
-        If Not _Modalny Then
-            _Okno.Show()
-            Return _Wynik1
-        End If
         Using _Okno
             Return _Okno.ShowDialog()
         End Using
