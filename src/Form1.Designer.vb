@@ -143,6 +143,7 @@ Partial Class Form1
         Me.DGV_Dok_wyslij.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCellsExceptHeader
         Me.DGV_Dok_wyslij.HeaderText = ""
         Me.DGV_Dok_wyslij.Name = "DGV_Dok_wyslij"
+        Me.DGV_Dok_wyslij.ReadOnly = True
         Me.DGV_Dok_wyslij.Width = 5
         '
         'DGV_Dok_Eksport

@@ -602,7 +602,8 @@ Public Class Form1
                 _BuyerName = _BuyerName & _trn.Item("TrN_PodNipE") & ";"
 
                 ' KCN_Kod is wrapped in ISNULL because of the LEFT JOIN, so goods without a CN
-                ' code give an empty string rather than DBNull.
+                ' code give an empty string rather than DBNull. "*" already holds a KCN_Kod column,
+                ' so the adapter names the wrapped one KCN_Kod1.
                 Dim _tab_E As DataTable = Tabela_Select("*,  ISNULL(CDN.KodyCN.KCN_Kod, '') AS KCN_Kod", "CDN.Towary INNER JOIN CDN.TraElem ON CDN.Towary.Twr_TwrId = CDN.TraElem.TrE_TwrId LEFT OUTER JOIN CDN.KodyCN ON CDN.Towary.Twr_KCNId = CDN.KodyCN.KCN_KCNId", "(TrE_TrNId = " & _trn.Item("TrN_TrNID") & ") ", "", False, 0)
                 For Each _elem_jm As DataRow In _tab_E.Rows
                     _ItemUnit = ""
@@ -655,8 +656,8 @@ Public Class Form1
                     If Rejestr_Odczytaj("Stały kod CN (99999999050) <Tak/Nie>", False).ToString.Trim.ToUpper = "TAK" Then
                         _CommodityFields = _CommodityFields & "99999999050;" 'Kod transakcji towaru (wymagany dla dużych, państwowych, wybranych firm)  - KOD STAŁY "99999999050"
                     Else
-                        _CommodityCode = _elem_jm.Item("KCN_Kod")
-                        _CommodityFields = _CommodityFields & _elem_jm.Item("KCN_Kod") & ";" 'Kod transakcji towaru (wymagany dla dużych, państwowych, wybranych firm) – kod taryfy celnej (stosowany w regionie)																												
+                        _CommodityCode = _elem_jm.Item("KCN_Kod1")
+                        _CommodityFields = _CommodityFields & _elem_jm.Item("KCN_Kod1") & ";" 'Kod transakcji towaru (wymagany dla dużych, państwowych, wybranych firm) – kod taryfy celnej (stosowany w regionie)																												
                     End If
 
                     ' The weight is the net mass from the newest Intrastat line (by year, month,

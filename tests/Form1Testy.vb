@@ -120,7 +120,7 @@ Public Class Form1Testy
         Assert.Matches("^A999_" & Format(Today, "yyyy-MM") & "_\d{4}-\d\d-\d\d \d\d-\d\d-\d\d\.csv$", Path.GetFileName(_Plik))
         Assert.Contains(CByte(&HFC), File.ReadAllBytes(_Plik))  ' ü of Müller in windows-1250
         Dim _Linie = File.ReadAllLines(_Plik, Encoding.GetEncoding("windows-1250")).Select(Function(l) l.Split(";"c)).ToArray
-        Assert.Equal(5, _Linie.Length)
+        Assert.Equal(6, _Linie.Length)
         Assert.Equal(39, _Linie(0).Length)
         Dim _FS = _Linie.Single(Function(l) l(2) = "10" AndAlso l(4) = "Goods"), _FSkor = _Linie.Single(Function(l) l(2) = "11")
         Assert.Equal({"10", "SALE", "Goods", "PL", "5250000001"}, _FS.Skip(2).Take(5))
@@ -186,8 +186,11 @@ Public Class Form1Testy
         f.Button_Wczytaj.PerformClick()
         Dim _Plik = Eksportuj(f)
         Assert.StartsWith("A123_", Path.GetFileName(_Plik))
-        Dim _FS = File.ReadAllLines(_Plik)(1).Split(";"c)
-        Assert.Equal({"85171300", 2.25D.ToString("0.000")}, {_FS(35), _FS(36)})
+        Dim _Linie = File.ReadAllLines(_Plik).Select(Function(l) l.Split(";"c)).ToArray
+        Assert.Equal({"85171300", 2.25D.ToString("0.000")}, {_Linie(1)(35), _Linie(1)(36)})
+        ' Goods without a CN code: an empty code, so no Intrastat weight.
+        Assert.Equal({"", "0"}, _Linie.Single(Function(l) l(2) = "13").Skip(35).Take(2))
+        Assert.Equal(4L, Sql("SELECT count(*) FROM JK_OPT2AMAVAT"))
     End Sub
 
     <Fact>

@@ -22,7 +22,7 @@ Friend Module Pomoc
         Return CType(CObj(_Forma.Controls.Find(_Nazwa, True)(0)), T)
     End Function
 
-    ''' <summary>Raises a protected event method (OnCellClick, OnMouseEnter, ...) as the mouse would.</summary>
+    ''' <summary>Raises a protected event method (OnMouseDown, OnMouseEnter, ...) as the mouse would.</summary>
     Sub Mysz(_Kontrolka As Control, _Metoda As String, _Argumenty As EventArgs)
         _Kontrolka.GetType.GetMethod(_Metoda, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {_Argumenty.GetType}, Nothing).Invoke(_Kontrolka, {_Argumenty})
     End Sub
@@ -33,10 +33,13 @@ Friend Module Pomoc
             Select(Function(w) CStr(w.Cells("DGV_Dok_NumerPelny").Value)).OrderBy(Function(n) n, StringComparer.Ordinal).ToArray
     End Function
 
-    ''' <summary>Clicks the tick cell of the document's row.</summary>
+    ''' <summary>Clicks the tick cell of the document's row through the grid's own mouse handling.</summary>
     Sub Zaznacz(_Forma As Form, _Numer As String)
         Dim _Dok = K(Of DataGridView)(_Forma, "DGV_Dok")
-        Mysz(_Dok, "OnCellClick", New DataGridViewCellEventArgs(0, _Dok.Rows.Cast(Of DataGridViewRow).First(Function(w) CStr(w.Cells("DGV_Dok_NumerPelny").Value) = _Numer).Index))
+        Dim _Komorka = _Dok.GetCellDisplayRectangle(0, _Dok.Rows.Cast(Of DataGridViewRow).First(Function(w) CStr(w.Cells("DGV_Dok_NumerPelny").Value) = _Numer).Index, False)
+        Dim _Klik As New MouseEventArgs(MouseButtons.Left, 1, _Komorka.X + _Komorka.Width \ 2, _Komorka.Y + _Komorka.Height \ 2, 0)
+        Mysz(_Dok, "OnMouseDown", _Klik)
+        Mysz(_Dok, "OnMouseUp", _Klik)
     End Sub
 
     Private ReadOnly _Odpowiedzi As New Queue(Of Action(Of Form))
@@ -102,10 +105,11 @@ Friend Module Pomoc
             If d(8) Then Wstaw("cdn.VatNag", {d(0)})
         Next
         Wstaw("cdn.KodyCN", {1, "85171300"}, {2, "99831300"})
-        Wstaw("cdn.Towary", {1, 1, 1}, {2, 4, 2})
+        Wstaw("cdn.Towary", {1, 1, 1}, {2, 4, 2}, {3, 1, DBNull.Value})
         ' document, goods, code, name, unit, quantity, VAT rate, net, gross
         Wstaw("cdn.TraElem", {10, 1, "KOD1", "Towar 1", "szt", 1, 23, 100.37D, 123.45D}, {10, 2, "KOD2", "Usługa 2", "szt", 1, 23, 40.65D, 50D},
-              {11, 1, "KOD1", "Towar 1", "szt", 1, 23, -19.07D, -23.45D}, {12, 1, "KOD1", "Towar 1", "szt", 1, 23, 8.13D, 10D})
+              {11, 1, "KOD1", "Towar 1", "szt", 1, 23, -19.07D, -23.45D}, {12, 1, "KOD1", "Towar 1", "szt", 1, 23, 8.13D, 10D},
+              {13, 3, "KOD3", "Towar bez kodu CN", "szt", 1, 23, -8.13D, -10D})
         Wstaw("cdn.IntrastatNag", {1, 1, 2020, 5, 1, 0}, {2, 1, 2020, 6, 1, 0})
         Wstaw("cdn.IntrastatElem", {1, "85171300", "DE", 1.5D}, {2, "85171300", "DE", 2.25D}, {1, "99999999050", "DE", 0.75D})
     End Sub
