@@ -578,7 +578,7 @@ Public Class Form1
                 '   SALE - Sprzedaż towarów (jeżeli dokument jest FS, PA)	
                 '   REFUND - Zwrot towarów (jeżeli dokument jest FSkor, PAkor)	
                 _SentFromCountry = _SentFromCountry & "PL;"
-                _SentFromCountry = _SentFromCountry & _NIP & ";" ' Oznaczenie kraju (PL) i kod pocztowy miejsca wysyłki (np. 00-001)
+                _SentFromCountry = _SentFromCountry & _Kod_Pocztowy.Trim & ";" ' Oznaczenie kraju (PL) i kod pocztowy miejsca wysyłki (np. 00-001)
                 _SentFromCountry = _SentFromCountry & "DE;"
                 _SentFromCountry = _SentFromCountry & _trn.Item("TrN_PodKodPocztowy") & ";" ' Oznaczenie kraju (DE) i kod pocztowy miejsca dostawy (np. 00-001)	
                 ' Dates appended without Format use the default conversion, so their text follows

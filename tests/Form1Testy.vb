@@ -123,7 +123,7 @@ Public Class Form1Testy
         Assert.Equal(6, _Linie.Length)
         Assert.Equal(39, _Linie(0).Length)
         Dim _FS = _Linie.Single(Function(l) l(2) = "10" AndAlso l(4) = "Goods"), _FSkor = _Linie.Single(Function(l) l(2) = "11")
-        Assert.Equal({"10", "SALE", "Goods", "PL", "5250000001"}, _FS.Skip(2).Take(5))
+        Assert.Equal({"10", "SALE", "Goods", "PL", "00-950"}, _FS.Skip(2).Take(5))  ' SentFromZIP: the company's postal code
         Assert.Equal({"Müller GmbH", 123.45D.ToString, "99999999050", 0.75D.ToString("0.000")}, {_FS(28), _FS(21), _FS(35), _FS(36)})
         Assert.Single(_Linie, Function(l) l(2) = "10" AndAlso l(4) = "Services")
         Assert.Equal({"11", "REFUND"}, _FSkor.Skip(2).Take(2))

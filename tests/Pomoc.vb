@@ -92,7 +92,7 @@ Friend Module Pomoc
         Wstaw("cdn.Magazyny", {1, "MAG", "Magazyn główny", "R1", 0}, {2, "MAG2", "Drugi", "R2", 0}, {3, "STARY", "Stary", "R3", 1})
         Wstaw("cdn.FormyPlatnosci", {1, "gotówka"})
         Wstaw("cdn.Kontrahenci", {1, "KLIENT"})
-        Wstaw("cdn.Firma", {1153, "5250000001"}, {1101, "Firma"})
+        Wstaw("cdn.Firma", {1153, "5250000001"}, {1156, "00-950"}, {1101, "Firma"})
         Dim _Dzien As New Date(Today.Year, Today.Month, 3)
         ' id, type, correction, corrected id, buffer, number, day, warehouse, in the VAT register
         For Each d In {({10, 302, 0, DBNull.Value, 0, "FS/1/DE", 0, 1, True}), ({11, 302, 1, 10, 0, "FSK/1/DE", 1, 1, True}),
