@@ -227,7 +227,7 @@ Public Class Form1
         Button_Zapisz.Enabled = False
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_NEW.CheckedChanged
+    Private Sub RadioButton_NEW_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_NEW.CheckedChanged
         If _load Then Exit Sub
 
         DGV_Dok.Columns("DGV_Dok_wyslij").Visible = False
@@ -239,7 +239,7 @@ Public Class Form1
         Button_Zapisz.Enabled = False
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_ALL.CheckedChanged
+    Private Sub RadioButton_ALL_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_ALL.CheckedChanged
         If _load Then Exit Sub
 
         ' ALL shows the already-exported flag. Check also shows the tick column used to choose
@@ -253,7 +253,7 @@ Public Class Form1
         Button_Zapisz.Enabled = False
     End Sub
 
-    Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_Check.CheckedChanged
+    Private Sub RadioButton_Check_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_Check.CheckedChanged
         If _load Then Exit Sub
 
         DGV_Dok.Columns("DGV_Dok_wyslij").Visible = True
