@@ -62,24 +62,24 @@ Public Class Form1
     End Sub
 
     Public Sub Sprawdz_Tabele()
-        Dim _Sql_Uzytkownicy As String = ""
+        Dim _Sql_Tabela As String = ""
 
-        _Sql_Uzytkownicy &= "SET ANSI_NULLS ON" & vbNewLine
-        _Sql_Uzytkownicy &= "SET QUOTED_IDENTIFIER ON" & vbNewLine
+        _Sql_Tabela &= "SET ANSI_NULLS ON" & vbNewLine
+        _Sql_Tabela &= "SET QUOTED_IDENTIFIER ON" & vbNewLine
         ' The table is created only when missing, so this runs harmlessly on every start. Each row
         ' marks one exported TrNID with the time of export.
-        _Sql_Uzytkownicy &= "IF not EXISTS (SELECT * FROM sys.objects WHERE object_id = OBJECT_ID(N'[dbo].[JK_OPT2AMAVAT]') AND type in (N'U'))" & vbNewLine
-        _Sql_Uzytkownicy &= "CREATE TABLE [dbo].[JK_OPT2AMAVAT](" & vbNewLine
-        _Sql_Uzytkownicy &= "[JK_OPT2AMAVAT_ID] [int] IDENTITY(1,1) NOT NULL," & vbNewLine
-        _Sql_Uzytkownicy &= "[JK_OPT2AMAVAT_TrNID] [int] NOT NULL," & vbNewLine
-        _Sql_Uzytkownicy &= "[JK_OPT2AMAVAT_Eksport] [bit] NOT NULL," & vbNewLine
-        _Sql_Uzytkownicy &= "[JK_OPT2AMAVAT_Data] [datetime] NULL," & vbNewLine
-        _Sql_Uzytkownicy &= "CONSTRAINT [PK_JK_OPT2AMAVAT] PRIMARY KEY CLUSTERED " & vbNewLine
-        _Sql_Uzytkownicy &= "(" & vbNewLine
-        _Sql_Uzytkownicy &= "[JK_OPT2AMAVAT_ID] Asc" & vbNewLine
-        _Sql_Uzytkownicy &= ")WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, IGNORE_DUP_KEY = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]" & vbNewLine
-        _Sql_Uzytkownicy &= ") ON [PRIMARY]" & vbNewLine
-        Module_JK_Tabele.Tabela_WykonajPolecenie(_Sql_Uzytkownicy, False, 0)
+        _Sql_Tabela &= "IF not EXISTS (SELECT * FROM sys.objects WHERE object_id = OBJECT_ID(N'[dbo].[JK_OPT2AMAVAT]') AND type in (N'U'))" & vbNewLine
+        _Sql_Tabela &= "CREATE TABLE [dbo].[JK_OPT2AMAVAT](" & vbNewLine
+        _Sql_Tabela &= "[JK_OPT2AMAVAT_ID] [int] IDENTITY(1,1) NOT NULL," & vbNewLine
+        _Sql_Tabela &= "[JK_OPT2AMAVAT_TrNID] [int] NOT NULL," & vbNewLine
+        _Sql_Tabela &= "[JK_OPT2AMAVAT_Eksport] [bit] NOT NULL," & vbNewLine
+        _Sql_Tabela &= "[JK_OPT2AMAVAT_Data] [datetime] NULL," & vbNewLine
+        _Sql_Tabela &= "CONSTRAINT [PK_JK_OPT2AMAVAT] PRIMARY KEY CLUSTERED " & vbNewLine
+        _Sql_Tabela &= "(" & vbNewLine
+        _Sql_Tabela &= "[JK_OPT2AMAVAT_ID] Asc" & vbNewLine
+        _Sql_Tabela &= ")WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, IGNORE_DUP_KEY = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]" & vbNewLine
+        _Sql_Tabela &= ") ON [PRIMARY]" & vbNewLine
+        Module_JK_Tabele.Tabela_WykonajPolecenie(_Sql_Tabela, False, 0)
     End Sub
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -429,7 +429,7 @@ Public Class Form1
 
 
     Private Sub Zapisz_PLIK()
-        Dim _tab_ElemJM As DataTable
+        Dim _tab_Intrastat As DataTable
 
         ' The rows come back ordered by Fir_Numer, so the two postal-code parts and the three
         ' e-mail parts are joined in that order. Each part is followed by a space: values "A" and
@@ -462,7 +462,7 @@ Public Class Form1
 
         ' The combo's current text is trusted here because any change to it after loading disables
         ' export until the list is reloaded.
-        Dim _Rejestr_Magazynu As String = ComboBox_Magazyny.Text
+        Dim _Symbol_Magazynu As String = ComboBox_Magazyny.Text
         Dim _Cmd_Magazyn As String = "All"
         Dim _Cmd_Rodzaj As String = "Wszystkie magazyny"
         Dim _Eksporty As String = ""
@@ -481,10 +481,10 @@ Public Class Form1
             ' "Mag_Symbol <> ''" gives the optional " and Trn_TrnID in (...)" suffix a base
             ' condition to attach to.
             _docs_to_export = _Dokumenty.Select("Mag_Symbol <> ''" & IIf(Not _Eksporty.Trim = "", " and Trn_TrnID in (" & _Eksporty & ")", ""))
-            _Rejestr_Magazynu = "Wszystkie"
+            _Symbol_Magazynu = "Wszystkie"
         Else
-            _docs_to_export = _Dokumenty.Select("Mag_Symbol = '" & _Rejestr_Magazynu.Replace("'", "''") & "'" & IIf(Not _Eksporty.Trim = "", " and Trn_TrnID in (" & _Eksporty & ")", ""))
-            Dim _tab_Mag As DataTable = Tabela_Select("Mag_Rejestr, Mag_Nazwa", "cdn.Magazyny", "Mag_Symbol = '" & _Rejestr_Magazynu.Replace("'", "''") & "'", "", False, 0)
+            _docs_to_export = _Dokumenty.Select("Mag_Symbol = '" & _Symbol_Magazynu.Replace("'", "''") & "'" & IIf(Not _Eksporty.Trim = "", " and Trn_TrnID in (" & _Eksporty & ")", ""))
+            Dim _tab_Mag As DataTable = Tabela_Select("Mag_Rejestr, Mag_Nazwa", "cdn.Magazyny", "Mag_Symbol = '" & _Symbol_Magazynu.Replace("'", "''") & "'", "", False, 0)
             _Cmd_Magazyn = _tab_Mag.Rows(0).Item("Mag_Rejestr")
             _Cmd_Rodzaj = _tab_Mag.Rows(0).Item("Mag_Nazwa")
         End If
@@ -663,9 +663,9 @@ Public Class Form1
                     ' The weight is the net mass from the newest Intrastat line (by year, month,
                     ' number, then version) with the same CN code, country DE and IsN_Typ = 1. It
                     ' does not depend on the item's quantity. With no match the weight is 0.
-                    _tab_ElemJM = Tabela_Select(" top(1) IsE_MasaNetto", "CDN.IntrastatElem INNER JOIN CDN.IntrastatNag ON CDN.IntrastatElem.IsE_IsNId = CDN.IntrastatNag.IsN_IsNId", "(CDN.IntrastatElem.IsE_CN = N'" & _CommodityCode.Replace("'", "''") & "') AND (CDN.IntrastatElem.IsE_Kraj = N'DE') AND (CDN.IntrastatNag.IsN_Typ = 1)", "IsN_Rok DESC, IsN_Miesiac DESC, IsN_Numer DESC, IsN_Wersja DESC", False, 0)
-                    If _tab_ElemJM.Rows.Count > 0 Then
-                        _CommodityFields = _CommodityFields & _tab_ElemJM.Rows(0).Item("IsE_MasaNetto") & ";" 'Masa netto towaru 
+                    _tab_Intrastat = Tabela_Select(" top(1) IsE_MasaNetto", "CDN.IntrastatElem INNER JOIN CDN.IntrastatNag ON CDN.IntrastatElem.IsE_IsNId = CDN.IntrastatNag.IsN_IsNId", "(CDN.IntrastatElem.IsE_CN = N'" & _CommodityCode.Replace("'", "''") & "') AND (CDN.IntrastatElem.IsE_Kraj = N'DE') AND (CDN.IntrastatNag.IsN_Typ = 1)", "IsN_Rok DESC, IsN_Miesiac DESC, IsN_Numer DESC, IsN_Wersja DESC", False, 0)
+                    If _tab_Intrastat.Rows.Count > 0 Then
+                        _CommodityFields = _CommodityFields & _tab_Intrastat.Rows(0).Item("IsE_MasaNetto") & ";" 'Masa netto towaru 
                     Else
                         _CommodityFields = _CommodityFields & "0;" 'Masa netto towaru 
                     End If
