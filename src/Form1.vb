@@ -489,14 +489,7 @@ Public Class Form1
             _Cmd_Rodzaj = _tab_Mag.Rows(0).Item("Mag_Nazwa")
         End If
 
-        Dim Rok_I_Miesiac_Od As String = Format(DateTimePicker1.Value, "yyyyMMdd000000")
-        Dim Rok_I_Miesiac_Do As String = Format(DateTimePicker2.Value, "yyyyMMdd000000")
-
-        Dim _Link_naslowy As String
-
         Dim Przeglad As New FolderBrowserDialog
-
-        _Link_naslowy = My.Application.Info.AssemblyName
 
         ' On Cancel nothing is written and nothing is recorded.
         If Przeglad.ShowDialog() = DialogResult.OK Then
@@ -518,7 +511,7 @@ Public Class Form1
             ' The name is folder + "A" + customer number + "_" + month + "_" + timestamp to the
             ' second + ".csv". For customer 999 that is A999_<yyyy-MM>_<yyyy-MM-dd HH-mm-ss>.csv.
             ' A new file is created on each run.
-            Dim sw As New System.IO.StreamWriter((JK_LastChar(Przeglad.SelectedPath, "\") + "A" & _customer_no & "_" & _Rok_Miesiac & "_" & Format(Now(), "yyyy-MM-dd HH-mm-ss") & ".csv").ToString(), False, _e)
+            Dim sw As New System.IO.StreamWriter(JK_LastChar(Przeglad.SelectedPath, "\") & "A" & _customer_no & "_" & _Rok_Miesiac & "_" & Format(Now(), "yyyy-MM-dd HH-mm-ss") & ".csv", False, _e)
 
             Dim _Period As String = ""
             Dim _SentFromCountry As String = ""
